@@ -53,6 +53,7 @@ Partial Class frm_Main
         '
         'dgv_Icon
         '
+        Me.dgv_Icon.AllowUserToAddRows = False
         Me.dgv_Icon.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgv_Icon.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column1, Me.Column2})
         Me.dgv_Icon.Location = New System.Drawing.Point(111, 60)

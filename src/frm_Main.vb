@@ -98,7 +98,7 @@ Public Class frm_Main
                     dgv_Icon.Rows.Add()
                     ' pinX counts only the rows added in this loop, so it equals the new row's
                     ' index only when the grid starts with no rows.
-                    dgv_Icon.Item(0, pinX).Value = myIcon
+                    dgv_Icon.Item(0, pinX).Value = myIcon.ToBitmap
                     dgv_Icon.Item(1, pinX).Value = fileinfo.Name
                     pinX += 1
                 End If
@@ -163,7 +163,7 @@ Public Class frm_Main
         ' "tool.exe" becomes "tool.png".
         filename = System.IO.Path.GetFileNameWithoutExtension(dgv_Icon.Item(1, dgv_Icon.CurrentCell.RowIndex).Value)
         If saveFolder.ShowDialog = Windows.Forms.DialogResult.OK Then
-            folderPath = saveFolder.SelectedPath & "\" & filename & ".png"
+            folderPath = System.IO.Path.Combine(saveFolder.SelectedPath, filename & ".png")
             pct_Icon.BackgroundImage.Save(folderPath, System.Drawing.Imaging.ImageFormat.Png)
             My.Settings.Save_Folder = saveFolder.SelectedPath
             My.Settings.Save()

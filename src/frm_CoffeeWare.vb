@@ -1,0 +1,3 @@
+Public Class frm_CoffeeWare
+
+End Class
