@@ -13,11 +13,7 @@ Public Class MainFormTests
     Private Shared ReadOnly NoPrograms As String = Path.Combine(Root, "none") ' readme.txt
     Private Shared ReadOnly Output As String = Path.Combine(Root, "out")
 
-    Private ReadOnly Property Settings As Ash_IconExtractor.My.MySettings
-        Get
-            Return Ash_IconExtractor.My.MySettings.Default
-        End Get
-    End Property
+    Private Shared ReadOnly Settings As Ash_IconExtractor.My.MySettings = Ash_IconExtractor.My.MySettings.Default
 
     <SetUp>
     Public Sub SetUp()
