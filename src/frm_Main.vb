@@ -113,11 +113,16 @@ Public Class frm_Main
                 pct_Icon.BackgroundImage = Nothing
             End If
         Catch ex As Exception
+            ' The rows already added go too: the message replaces the folder path that a click reads.
+            cls_DGV.prc_Clear_DGV()
             txt_FolderPath.Text = "　抽出できるアイコンが見つかりませんでした"
             btn_Copy.Visible = False
             btn_Save.Visible = False
             pct_Icon.BackgroundImage = Nothing
         End Try
+        ' The new list starts with no row selected and no large icon, so clicking its first row shows it.
+        dgv_Icon.ClearSelection()
+        pct_Icon.BackgroundImage = Nothing
         IgnoreEvent = False
     End Sub
 
@@ -134,6 +139,7 @@ Public Class frm_Main
         Dim FolderPath As String = txt_FolderPath.Text & "\" & dgv_Icon.Item(1, myRow).Value
         Dim myIcon As System.Drawing.Icon = System.Drawing.Icon.ExtractAssociatedIcon(FolderPath)
         Dim myImage As Bitmap = myIcon.ToBitmap
+        myIcon.Dispose()
         Return myImage
     End Function
 

@@ -50,11 +50,13 @@ Public Class MainFormTests
         Return form.dgv_Icon.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).OrderBy(Function(n) n).ToArray()
     End Function
 
-    ' Clicks the program's line, after another line as a user would when it is already current.
+    ' Clicks the program's line with the mouse.
     Private Sub ClickProgram(form As frm_Main, name As String)
         Dim row = form.dgv_Icon.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = name).Index
-        form.dgv_Icon.CurrentCell = form.dgv_Icon(1, If(row = 0, 1, 0))
-        form.dgv_Icon.CurrentCell = form.dgv_Icon(1, row)
+        Dim cell = form.dgv_Icon.GetCellDisplayRectangle(1, row, False)
+        Dim click As New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0)
+        Raise(form.dgv_Icon, "MouseDown", click)
+        Raise(form.dgv_Icon, "MouseUp", click)
     End Sub
 
     ' Runs the action and answers each modal dialog that it opens with its default button; returns
@@ -179,15 +181,28 @@ Public Class MainFormTests
         Assert.That(form.txt_FolderPath.Text, [Is].EqualTo("　抽出できるアイコンが見つかりませんでした"))
         Assert.That(form.pct_Icon.BackgroundImage, [Is].Null)
         Assert.That({form.btn_Copy.Visible, form.btn_Save.Visible}, Has.All.False)
+
+        ' The folder empties once the first line is in, so reading the second program's icon fails.
+        Dim vanish As DataGridViewRowsAddedEventHandler = Sub() Directory.GetFiles(Tools).ToList().ForEach(AddressOf System.IO.File.Delete)
+        AddHandler form.dgv_Icon.RowsAdded, vanish
+        Raise(form, "DragDrop", Dragging(Tools))
+        RemoveHandler form.dgv_Icon.RowsAdded, vanish
+        Assert.That(form.txt_FolderPath.Text, [Is].EqualTo("　抽出できるアイコンが見つかりませんでした"))
+        Assert.That(form.dgv_Icon.Rows.Count, [Is].EqualTo(0))
     End Sub
 
     <Test>
-    Public Sub ClickProgram_ShowsItsIconLarge()
+    Public Sub ClickProgram_ShowsItsIconLarge_AndANewFolderClearsIt()
         Settings.Open_Folder = Tools
         Dim form = Start()
-        ClickProgram(form, "Other.EXE")
+        ClickProgram(form, form.dgv_Icon(1, 0).Value)
         Assert.That(form.pct_Icon.BackgroundImage, [Is].InstanceOf(Of Bitmap))
         Assert.That({form.btn_Copy.Visible, form.btn_Save.Visible}, Has.All.True)
+
+        Raise(form, "DragDrop", Dragging(Others))
+        Assert.That(form.pct_Icon.BackgroundImage, [Is].Null)
+        ClickProgram(form, "setup.exe")
+        Assert.That(form.pct_Icon.BackgroundImage, [Is].InstanceOf(Of Bitmap))
     End Sub
 
     <Test>
