@@ -205,14 +205,12 @@ Public Class frm_Main
 
     Private Sub frm_Main_DragEnter(sender As Object, e As DragEventArgs) Handles Me.DragEnter, txt_FolderPath.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then 'ファイルドロップの判定
-            Dim fname As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
             e.Effect = DragDropEffects.Copy
         End If
     End Sub
 
     Private Sub frm_Main_DragOver(sender As Object, e As DragEventArgs) Handles Me.DragOver, txt_FolderPath.DragOver
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then 'ファイルドロップの判定
-            Dim fname As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
             e.Effect = DragDropEffects.Copy
 
             ' The cursor is converted to form coordinates so the drop marker follows the pointer.
