@@ -36,7 +36,7 @@ Public Class frm_Main
     Private Sub prc_DispVersion()
         Dim ver As FileVersionInfo
         ver = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location)
-        Dim myVer As String = ver.ProductVersion.ToString
+        Dim myVer As String = ver.ProductVersion
         Me.Text = "Ash IconExtractor  (ver. " & myVer & ")" 'バージョン表示
     End Sub
 
@@ -215,7 +215,7 @@ Public Class frm_Main
 
             ' The cursor is converted to form coordinates so the drop marker follows the pointer.
             Dim pos As Point = Me.PointToClient(Cursor.Position)
-            pct_DD.Location = New Point(pos.X, pos.Y)
+            pct_DD.Location = pos
             pct_DD.Visible = True
         End If
     End Sub
