@@ -136,8 +136,8 @@ Public Class frm_Main
     Private Function fnc_GetBmp(myRow As Integer) As Bitmap
         ' The icon is read again from disk, using the folder text and the file name in column 1 of
         ' the clicked row.
-        Dim FolderPath As String = txt_FolderPath.Text & "\" & dgv_Icon.Item(1, myRow).Value
-        Dim myIcon As System.Drawing.Icon = System.Drawing.Icon.ExtractAssociatedIcon(FolderPath)
+        Dim FilePath As String = txt_FolderPath.Text & "\" & dgv_Icon.Item(1, myRow).Value
+        Dim myIcon As System.Drawing.Icon = System.Drawing.Icon.ExtractAssociatedIcon(FilePath)
         Dim myImage As Bitmap = myIcon.ToBitmap
         myIcon.Dispose()
         Return myImage
@@ -154,7 +154,7 @@ Public Class frm_Main
         If pct_Icon.BackgroundImage Is Nothing Then Exit Sub
 
         Dim filename As String
-        Dim folderPath As String
+        Dim filePath As String
         Dim saveFolder As New System.Windows.Forms.FolderBrowserDialog
         With saveFolder
             .Description = "Folder to save"
@@ -169,8 +169,8 @@ Public Class frm_Main
         ' "tool.exe" becomes "tool.png".
         filename = System.IO.Path.GetFileNameWithoutExtension(dgv_Icon.Item(1, dgv_Icon.CurrentCell.RowIndex).Value)
         If saveFolder.ShowDialog = Windows.Forms.DialogResult.OK Then
-            folderPath = System.IO.Path.Combine(saveFolder.SelectedPath, filename & ".png")
-            pct_Icon.BackgroundImage.Save(folderPath, System.Drawing.Imaging.ImageFormat.Png)
+            filePath = System.IO.Path.Combine(saveFolder.SelectedPath, filename & ".png")
+            pct_Icon.BackgroundImage.Save(filePath, System.Drawing.Imaging.ImageFormat.Png)
             My.Settings.Save_Folder = saveFolder.SelectedPath
             My.Settings.Save()
             MsgBox(filename & ".png を保存しました")
