@@ -85,7 +85,7 @@ Public Class frm_Main
         cls_DGV.prc_Clear_DGV()
         Dim dirInfo As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(txt_FolderPath.Text)
         Try
-            Dim pinX As Integer = 0
+            Dim rowIndex As Integer = 0
             For Each fileinfo As System.IO.FileInfo In dirInfo.GetFiles
                 ' Only ".exe" files are listed; ToLower makes ".EXE" match too.
                 If fileinfo.Extension.ToLower <> ".exe" Then
@@ -96,11 +96,11 @@ Public Class frm_Main
                 If myImg.Images.ContainsKey(fileinfo.Extension) = False Then
                     myIcon = System.Drawing.Icon.ExtractAssociatedIcon(fileinfo.FullName)
                     dgv_Icon.Rows.Add()
-                    ' pinX counts only the rows added in this loop, so it equals the new row's
+                    ' rowIndex counts only the rows added in this loop, so it equals the new row's
                     ' index only when the grid starts with no rows.
-                    dgv_Icon.Item(0, pinX).Value = myIcon.ToBitmap
-                    dgv_Icon.Item(1, pinX).Value = fileinfo.Name
-                    pinX += 1
+                    dgv_Icon.Item(0, rowIndex).Value = myIcon.ToBitmap
+                    dgv_Icon.Item(1, rowIndex).Value = fileinfo.Name
+                    rowIndex += 1
                 End If
             Next
 
